@@ -42,8 +42,13 @@ Public MustInherit Class ProgramTest
         Return AppDir & "\Images\" & n & ".bmp"
     End Function
 
+    ' Raises an event as the control itself does, through its protected On... method.
+    Protected Shared Sub Raise(target As Object, method As String, e As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
     Protected Shared Sub Tick(timer As Timer)
-        GetType(Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+        Raise(timer, "OnTick", EventArgs.Empty)
     End Sub
 
     Protected Shared Sub Pump(milliseconds As Integer)
@@ -122,7 +127,7 @@ Public MustInherit Class ProgramTest
         Cursor.Position = picture.PointToScreen(New Point(CInt(x * scale), CInt(y * scale)))
         Pump(300)
         Tick(Forms.SelecPoint.Timer1)
-        GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(picture, {New MouseEventArgs(MouseButtons.Left, 1, CInt(x * scale), CInt(y * scale), 0)})
+        Raise(picture, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, CInt(x * scale), CInt(y * scale), 0))
     End Sub
 
     ' Starts tracking with the button and lets Timer1 tick until finsuivi has written the CSV.
@@ -133,10 +138,26 @@ Public MustInherit Class ProgramTest
         End While
     End Sub
 
+    ' Records 6 frames, sets the clip start, the scale and the target at (x, y), and tracks point 1.
+    Protected Shared Sub TrackPoint1(clipStart As Integer, metres As String, x As Integer, y As Integer)
+        Record(6)
+        SetClip(clipStart)
+        SetScale(metres)
+        PickColour(x, y)
+        Track(Forms.Form1.Button3)
+    End Sub
+
     ' The newest CSV that finsuivi wrote, as rows of fields.
     Protected Shared Function ReadCsv() As String()()
         Dim name = AppDir & "\"
         Dim newest = IO.Directory.GetFiles(IO.Path.GetDirectoryName(AppDir)).Where(Function(f) f.StartsWith(name) And f.EndsWith(".csv")).OrderBy(Function(f) IO.File.GetLastWriteTime(f)).Last()
         Return IO.File.ReadAllLines(newest).Select(Function(line) line.Split(";"c)).ToArray()
     End Function
+
+    Protected Shared Sub AssertRow(expected As Double(), row As String())
+        Assert.Equal(expected.Length, row.Length)
+        For n = 0 To row.Length - 1
+            Assert.Equal(expected(n), CDbl(row(n)), 6)
+        Next
+    End Sub
 End Class
