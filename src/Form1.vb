@@ -211,13 +211,13 @@ Public Class Form1
             Dim i, j As Object
             Dim DEBcalc2 As DateTime
 
-            Dim maconnect As StreamReader
-
             ' A frame that cannot be opened is skipped by advancing numimg and searching the next
-            ' one. GoTo then bypasses the measurement for the failed frame.
+            ' one. GoTo then bypasses the measurement for the failed frame. The frame is copied so
+            ' that its file is closed at once.
             Try
-                maconnect = New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & numimg & ".bmp")
-                PictureBox1.Image = Image.FromStream(maconnect.BaseStream)
+                Using maconnect As New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & numimg & ".bmp"), lue As Image = Image.FromStream(maconnect.BaseStream)
+                    PictureBox1.Image = New Bitmap(lue)
+                End Using
             Catch ex As Exception
                 numimg += 1
                 recherchePT()
@@ -274,6 +274,7 @@ Public Class Form1
                     Application.DoEvents()
                 Next j
             Next i
+            source.Dispose()
 
             ' Keeps a grid cell only if it and its four neighbours all matched, so isolated
             ' matching pixels are dropped. The loops start one step in and stop one step early so
@@ -296,13 +297,13 @@ Public Class Form1
 
                 Next j
             Next i
-            ' When no cell qualifies, index is 0, the division fails and the error is swallowed.
-            ' The point is then recorded at (0, 0).
+            ' When no cell qualifies, index is 0 and the division fails: like a frame that cannot be
+            ' opened, the frame is then left out and no point is recorded.
             Try
                 SommeX = SommeX / index
                 SommeY = SommeY / index
             Catch ex As Exception
-
+                GoTo suiv
             End Try
 
             DestX = SommeX
@@ -310,9 +311,9 @@ Public Class Form1
             ListePointX(IndexListePoint) = DestX
             ListePointY(IndexListePoint) = DestY
             ' numimg has already been advanced, so the first frame of the clip gets time 0. The
-            ' step is a fixed 0.05 s per saved frame whatever rate TrackBar1 set; frame start+3
-            ' gives 0.15 s.
-            ListePointTPS(IndexListePoint) = (numimg - Form2.TrackBar1.Value - 1) * 0.05
+            ' step is Timer3's interval between two saved frames, set from the rate in TrackBar1;
+            ' at 20 Hz frame start+3 gives 0.15 s.
+            ListePointTPS(IndexListePoint) = (numimg - Form2.TrackBar1.Value - 1) * Timer3.Interval / 1000
             IndexListePoint += 1
 
             Label15.Text = "Px : " & DestX & vbCrLf & "Py : " & DestY & vbCrLf & "T : " & ListePointTPS(IndexListePoint - 1)
@@ -398,9 +399,9 @@ suiv:
         Print(1, "Temps en s;Position X en m;Position Y en m;Vitesse X en m/s;Vitesse Y en m/s;Accélération X en m/s²;Accélération Y en m/s²" & vbNewLine)
 
 
-        ' Index 0 is never written. The first and last rows carry position only. The second and
-        ' next-to-last rows add a central velocity. Interior rows also add acceleration.
-        For i = 1 To IndexListePoint - 1
+        ' The first and last rows carry position only. The second and next-to-last rows add a
+        ' central velocity. Interior rows also add acceleration.
+        For i = 0 To IndexListePoint - 1
 
             ' memo arrays receive half the pixel coordinate and the two-step difference, for point
             ' 1 or point 2 depending on which button started tracking.
@@ -421,10 +422,10 @@ suiv:
 
             End If
 
-            If i < 2 Or i > IndexListePoint - 2 Then
+            If i < 1 Or i > IndexListePoint - 2 Then
                 ' rapech scales pixel values to the metre units named in the header row.
                 Print(1, ListePointTPS(i) & ";" & ListePointX(i) * rapech & ";" & ListePointY(i) * rapech & vbNewLine)
-            ElseIf i < 3 Or i > IndexListePoint - 3 Then
+            ElseIf i < 2 Or i > IndexListePoint - 3 Then
                 Print(1, ListePointTPS(i) & ";" & ListePointX(i) * rapech & ";" & ListePointY(i) * rapech & ";" & (ListePointX(i + 1) - ListePointX(i - 1)) * rapech / (ListePointTPS(i + 1) - ListePointTPS(i - 1)) & ";" & (ListePointY(i + 1) - ListePointY(i - 1)) * rapech / (ListePointTPS(i + 1) - ListePointTPS(i - 1)) & vbNewLine)
             Else
                 ' Acceleration is the change between two-step velocities on either side of i.
@@ -446,7 +447,7 @@ suiv:
         FileClose(1)
 
 
-        MsgBox("Fichier créé : " & My.Computer.Clock.LocalTime.Hour & "h" & My.Computer.Clock.LocalTime.Minute & "min" & My.Computer.Clock.LocalTime.Second & "s.csv", MsgBoxStyle.Information, "Suivi terminé")
+        MsgBox("Fichier créé : " & Mid(NomFichier, Len(My.Application.Info.DirectoryPath) + 2), MsgBoxStyle.Information, "Suivi terminé")
         Try
             shellexecute(1, "open", NomFichier, "", My.Application.Info.DirectoryPath, 1)
 
@@ -674,9 +675,9 @@ suiv:
     ''' </summary>
     Public Sub rechercheimage()
         If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Images\" & Form2.TrackBar1.Value & ".bmp") = True Then
-            Dim maconnect As StreamReader
-            maconnect = New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & Form2.TrackBar1.Value & ".bmp")
-            PictureBox1.Image = Image.FromStream(maconnect.BaseStream)
+            Using maconnect As New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & Form2.TrackBar1.Value & ".bmp"), lue As Image = Image.FromStream(maconnect.BaseStream)
+                PictureBox1.Image = New Bitmap(lue)
+            End Using
         Else
             Try
                 Form2.TrackBar1.Value = Form2.TrackBar1.Value - 1

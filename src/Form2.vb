@@ -7,10 +7,12 @@ Public Class Form2
     Sub rechercheimage()
 
         ' Frames are files named by number. A missing one steps the bar back by one; stepping
-        ' below Minimum throws and ends the search.
+        ' below Minimum throws and ends the search. The frame is copied so that its file is closed
+        ' at once, and the frame shown before is released.
         If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\Images\" & TrackBar1.Value & ".bmp") Then
-            Dim s As New IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & TrackBar1.Value & ".bmp")
-            Form1.PictureBox1.Image = Image.FromStream(s.BaseStream)
+            Using s As New IO.StreamReader(My.Application.Info.DirectoryPath & "\Images\" & TrackBar1.Value & ".bmp"), lue As Image = Image.FromStream(s.BaseStream), ancienne As Image = Form1.PictureBox1.Image
+                Form1.PictureBox1.Image = New Bitmap(lue)
+            End Using
         Else
             Try
                 TrackBar1.Value = TrackBar1.Value - 1

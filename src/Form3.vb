@@ -27,9 +27,10 @@ Public Class Form3
         Else
             ' CDbl follows the current culture, so a failed parse is retried with the other
             ' decimal separator.
-            If InStr(textep, ",") = 0 Then
-                If InStr(textep, ".") = 0 Then
-                    ' Text with no separator is reset to 1; empty text gives a scale of 0.
+            If InStr(textep, ",") = 0 Or Not IsNumeric(Replace(textep, ",", ".")) Then
+                If InStr(textep, ".") = 0 Or Not IsNumeric(Replace(textep, ".", ",")) Then
+                    ' Text that is no number with either separator is reset to 1; empty text gives
+                    ' a scale of 0.
                     If TextBox1.Text <> "" Then
                         MsgBox("Echelle non numérique !")
                         TextBox1.Text = 1
@@ -58,7 +59,7 @@ Public Class Form3
         p1.Y = 0
         Dim context As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Drawing goes to a buffer shown in one step by Render, so redraws do not flicker.
-        Dim bgDrawing As BufferedGraphics = context.Allocate(Me.CreateGraphics(), Me.DisplayRectangle)
+        Dim bgDrawing As BufferedGraphics = context.Allocate(g, Me.DisplayRectangle)
 
         bgDrawing.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         bgDrawing.Graphics.Clear(Color.White)
@@ -67,6 +68,7 @@ Public Class Form3
             ' it cannot be read, only the segment is drawn.
             Dim imageA As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\Images\" & Form2.TrackBar1.Value & ".bmp")
             bgDrawing.Graphics.DrawImage(imageA, 0, 30, imageA.Width, imageA.Height)
+            imageA.Dispose()
         Catch ex As Exception
 
         End Try
@@ -78,6 +80,9 @@ Public Class Form3
 
 
         bgDrawing.Render()
+        bgDrawing.Dispose()
+        g.Dispose()
+        myPen.Dispose()
     End Sub
 
     Dim pt1 As Boolean

@@ -15,7 +15,7 @@ Public Class Form4
         p1.X = 0
         p1.Y = 0
         Dim context As BufferedGraphicsContext = BufferedGraphicsManager.Current
-        Dim bgDrawing As BufferedGraphics = context.Allocate(Me.CreateGraphics(), Me.DisplayRectangle)
+        Dim bgDrawing As BufferedGraphics = context.Allocate(g, Me.DisplayRectangle)
 
         bgDrawing.Graphics.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         bgDrawing.Graphics.Clear(Color.White)
@@ -23,9 +23,9 @@ Public Class Form4
         ' Any failure here skips the rest of the path, but the target square is still drawn.
         Try
             bgDrawing.Graphics.DrawImage(Form1.PictureBox1.Image, 0, 0, Form1.PictureBox1.Image.Width + 5, Form1.PictureBox1.Image.Height + 5)
-            ' Path lines start from entry 1, so entry 0 is never joined. Both ends are shifted 10
-            ' px right and down.
-            For i = 2 To Form1.IndexListePoint - 1
+            ' Path lines join each entry to the one before. Both ends are shifted 10 px right and
+            ' down.
+            For i = 1 To Form1.IndexListePoint - 1
                 bgDrawing.Graphics.DrawLine(Pens.Black, CInt(Form1.ListePointX(i)) + 10, CInt(Form1.ListePointY(i)) + 10, CInt(Form1.ListePointX(i - 1)) + 10, CInt(Form1.ListePointY(i - 1)) + 10)
             Next
             ' Only every sixth entry is marked, as a 2 px square with no offset.
@@ -42,6 +42,9 @@ Public Class Form4
         bgDrawing.Graphics.DrawRectangle(Pens.Red, Form1.DestX + 5, Form1.DestY + 5, 10, 10)
 
         bgDrawing.Render()
+        bgDrawing.Dispose()
+        g.Dispose()
+        myPen.Dispose()
     End Sub
 
 

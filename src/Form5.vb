@@ -26,7 +26,7 @@ Public Class Form5
         Dim nb_img As Object
 
         buf = BufferedGraphicsManager.Current
-        bufgr = buf.Allocate(Me.CreateGraphics, Me.DisplayRectangle)
+        bufgr = buf.Allocate(graph, Me.DisplayRectangle)
         bufgr.Graphics.SmoothingMode = SmoothingMode.HighQuality 'qualité maximale d'image
         bufgr.Graphics.Clear(Color.White)
 
@@ -40,7 +40,9 @@ Public Class Form5
             'affiche en double buffering:
             'tout d'abord les images séquentiellement grâce au trackbar correspondant à l'image voulue
             'puis  les vitesses, trajectoires ou perpendiculaires choisies dans le menu réolgage
-            bufgr.Graphics.DrawImage(Image.FromFile(My.Application.Info.DirectoryPath & "\Images\" & TrackBar1.Value + Form2.TrackBar1.Value & ".bmp"), 10, 10, CInt(Form1.PictureBox1.Image.Width / 2), CInt(Form1.PictureBox1.Image.Height / 2))
+            Using imageA As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\Images\" & TrackBar1.Value + Form2.TrackBar1.Value & ".bmp")
+                bufgr.Graphics.DrawImage(imageA, 10, 10, CInt(Form1.PictureBox1.Image.Width / 2), CInt(Form1.PictureBox1.Image.Height / 2))
+            End Using
             ' The image is drawn at half size with a 10 px margin, and the form is made 140 px
             ' taller than it so the sliders and checkboxes fit below. Any failure here leaves the
             ' image out but still draws the overlays.
@@ -96,6 +98,7 @@ Public Class Form5
                     xVmax = xb - CInt(Form1.memoVY1(nb_points - 1) / norme * 1000) : yVmax = yb + CInt(Form1.memoVX1(nb_points - 1) / norme * 1000)
                     bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb)) : xVmax = xb + CInt(Form1.memoVY1(nb_points - 1) / norme * 1000) : yVmax = yb - CInt(Form1.memoVX1(nb_points - 1) / norme * 1000)
                     bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
+                    descriptionP.Dispose()
                 Catch ex As Exception
                 End Try
             End If
@@ -117,6 +120,7 @@ Public Class Form5
                         bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
                         xVmax = xb + CInt(Form1.memoVY1(nb_points) / norme * 1000) : yVmax = yb - CInt(Form1.memoVX1(nb_points) / norme * 1000)
                         bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
+                        descriptionP.Dispose()
                     Catch ex As Exception
                     End Try
                 End If
@@ -137,12 +141,14 @@ Public Class Form5
                         End If
                     Catch ex As Exception 'si vecteur n'existe pas, passe à suivant sans marquer d'erreur
                     End Try
+                    descriptionT.Dispose()
                 Next
             End If
 
             'ENSUITE JUSTE POUR TESTER ECHELLE: affichage comparatif avec les memoX2 etc qui ne font que copier memoX1 etc pour vérifier que premier calcul juste
             'D'AUTRES DROITES PERPENDICULAIRES ET VITESSES EN COULEUR DIFFERENTE POUR VERIF
             'ECHELLE SUR L'ECRAN POUR LES VITESSES
+            descriptionV.Dispose()
             descriptionV = New Pen(Color.Brown, 2)
             ' The arrowhead offsets below divide by 2 instead of 3, so the brown heads are wider
             ' than the violet ones and both stay visible when the vectors coincide.
@@ -163,6 +169,7 @@ Public Class Form5
                     xVmax = xb - CInt(Form1.memoVY2(nb_points - 1) / norme * 1000) : yVmax = yb + CInt(Form1.memoVX2(nb_points - 1) / norme * 1000)
                     bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb)) : xVmax = xb + CInt(Form1.memoVY2(nb_points - 1) / norme * 1000) : yVmax = yb - CInt(Form1.memoVX2(nb_points - 1) / norme * 1000)
                     bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
+                    descriptionP.Dispose()
                 Catch ex As Exception
                 End Try
             End If
@@ -181,6 +188,7 @@ Public Class Form5
                         bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
                         xVmax = xb + CInt(Form1.memoVY2(nb_points) / norme * 1000) : yVmax = yb - CInt(Form1.memoVX2(nb_points) / norme * 1000)
                         bufgr.Graphics.DrawLine(descriptionP, CInt(xVmax), CInt(yVmax), CInt(xb), CInt(yb))
+                        descriptionP.Dispose()
                     Catch ex As Exception
                     End Try
                 End If
@@ -197,13 +205,17 @@ Public Class Form5
                         End If
                     Catch ex As Exception 'si vecteur n'existe pas, passe à suivant sans marquer d'erreur
                     End Try
+                    descriptionT.Dispose()
                 Next
             End If
+            descriptionV.Dispose()
 
         End If
         ' Until this call nothing reaches the screen, so an exception before it leaves the
         ' previous picture shown.
         bufgr.Render()
+        bufgr.Dispose()
+        graph.Dispose()
     End Sub
 
     Private Sub Form5_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -61,6 +61,7 @@ Public Class JobTests
         Forms.Form2.Button1.PerformClick()
         Assert.False(Forms.Form2.Visible)
         Assert.False(Forms.Form1.Button2.Enabled)
+        Assert.True(Enumerable.Range(0, 4).All(AddressOf Released))
     End Sub
 
     <Fact>
@@ -85,17 +86,21 @@ Public Class JobTests
         Assert.True(Forms.Form1.Button3.Enabled And Forms.Form1.Button8.Enabled)
     End Sub
 
-    ' Images\j.bmp holds the target at (20 + 4j, 20).
+    ' Images\j.bmp holds the target at (20 + 4j, 20), recorded at 25 Hz.
     <Fact>
     Public Sub TrackPoint1WritesTheCsv()
         DrawCamera(8, Function(k, x, y) If(Disc(x, y, 12 + 4 * k, 20), Target, Ground))
+        Forms.Form1.Show()
+        Forms.Form1.TrackBar1.Value = 25
+        Raise(Forms.Form1.TrackBar1, "OnScroll", EventArgs.Empty)
         TrackPoint1(0, "2", 20, 20)
         Assert.StartsWith("Px : 40" & vbCrLf & "Py : 20", Forms.Form1.Label15.Text)
         Assert.Contains("Suivi terminé", Boxes)
         Dim rows = ReadCsv()
-        Assert.Equal(6, rows.Length)
-        AssertRow({0.05, 24 * 0.04, 20 * 0.04}, rows(1))
-        AssertRow({0.1, 28 * 0.04, 20 * 0.04, 8 * 0.04 / 0.1, 0}, rows(2))
+        Assert.Equal(7, rows.Length)
+        AssertRow({0, 20 * 0.04, 20 * 0.04}, rows(1))
+        AssertRow({0.04, 24 * 0.04, 20 * 0.04, 8 * 0.04 / 0.08, 0}, rows(2))
+        Assert.True(Enumerable.Range(0, 6).All(AddressOf Released))
     End Sub
 
     ' Images\j.bmp holds the target at (20 + 4j, 14) and a green point at (16, 30 + 2j). Point 1's

@@ -42,6 +42,16 @@ Public MustInherit Class ProgramTest
         Return AppDir & "\Images\" & n & ".bmp"
     End Function
 
+    ' True when nothing holds frame n open, so that a new recording can replace it.
+    Protected Shared Function Released(n As Integer) As Boolean
+        Try
+            IO.File.Open(FramePath(n), IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None).Close()
+            Return True
+        Catch ex As IO.IOException
+            Return False
+        End Try
+    End Function
+
     ' Raises an event as the control itself does, through its protected On... method.
     Protected Shared Sub Raise(target As Object, method As String, e As EventArgs)
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {e})

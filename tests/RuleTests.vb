@@ -8,12 +8,16 @@ Public Class RuleTests
         Forms.Form1.DestB = colour.B
     End Sub
 
-    ' Saves the next frame, 40x40, lets recherchePT search it and gives the centre found.
-    Private Shared Function Centre(pixel As Func(Of Integer, Integer, Color)) As String
+    Private searched As Integer
+
+    ' Saves the next frame, 40x40, lets recherchePT search it and gives the centre found, or
+    ' nothing when no point was recorded.
+    Private Function Centre(pixel As Func(Of Integer, Integer, Color)) As String
         Dim n = CInt(Forms.Form1.IndexListePoint)
-        SaveFrame(FramePath(n), 40, 40, pixel)
+        SaveFrame(FramePath(searched), 40, 40, pixel)
+        searched += 1
         Forms.Form1.recherchePT()
-        Return Forms.Form1.ListePointX(n) & "," & Forms.Form1.ListePointY(n)
+        Return If(Forms.Form1.IndexListePoint > n, Forms.Form1.ListePointX(n) & "," & Forms.Form1.ListePointY(n), Nothing)
     End Function
 
     Private Shared Function Patch(colour As Color) As Func(Of Integer, Integer, Color)
@@ -24,13 +28,13 @@ Public Class RuleTests
     Public Sub CandidatKeepsEachChannelInItsToleranceAndTheShiftsAlike()
         Aim(Color.FromArgb(200, 100, 50))
         Assert.Equal("20,20", Centre(Patch(Color.FromArgb(225, 125, 75))))
-        Assert.Equal("0,0", Centre(Patch(Color.FromArgb(225, 100, 50))))
+        Assert.Null(Centre(Patch(Color.FromArgb(225, 100, 50))))
         Assert.Equal("20,20", Centre(Patch(Color.FromArgb(240, 140, 90))))
-        Assert.Equal("0,0", Centre(Patch(Color.FromArgb(241, 141, 91))))
+        Assert.Null(Centre(Patch(Color.FromArgb(241, 141, 91))))
         Assert.Equal("20,20", Centre(Patch(Color.FromArgb(160, 60, 10))))
-        Assert.Equal("0,0", Centre(Patch(Color.FromArgb(159, 59, 9))))
+        Assert.Null(Centre(Patch(Color.FromArgb(159, 59, 9))))
         Forms.Form1.TextBox2.Text = "10"
-        Assert.Equal("0,0", Centre(Patch(Color.FromArgb(225, 125, 75))))
+        Assert.Null(Centre(Patch(Color.FromArgb(225, 125, 75))))
     End Sub
 
     <Fact>
@@ -38,7 +42,7 @@ Public Class RuleTests
         Aim(Target)
         Dim strays As Func(Of Integer, Integer, Boolean) = Function(x, y) (x = 32 Or x = 36) And (y = 32 Or y = 36)
         Assert.Equal("20,20", Centre(Function(x, y) If(Disc(x, y, 20, 20) Or strays(x, y), Target, Ground)))
-        Assert.Equal("0,0", Centre(Function(x, y) If(strays(x, y), Target, Ground)))
+        Assert.Null(Centre(Function(x, y) If(strays(x, y), Target, Ground)))
     End Sub
 
     ' The point moves by x = 10 + 2k² px over frames k = 0 to 6, an acceleration of 1600 px/s².
@@ -53,10 +57,10 @@ Public Class RuleTests
         Next
         Forms.Form1.finsuivi()
         Dim rows = ReadCsv()
-        Assert.Equal({3, 5, 7, 7, 5, 3}, rows.Skip(1).Select(Function(row) row.Length))
-        AssertRow({0.05, 12, 14}, rows(1))
-        AssertRow({0.1, 18, 14, 160, 0}, rows(2))
-        AssertRow({0.15, 28, 14, 240, 0, 1600, 0}, rows(3))
+        Assert.Equal({3, 5, 7, 7, 7, 5, 3}, rows.Skip(1).Select(Function(row) row.Length))
+        AssertRow({0, 10, 14}, rows(1))
+        AssertRow({0.05, 12, 14, 80, 0}, rows(2))
+        AssertRow({0.1, 18, 14, 160, 0, 1600, 0}, rows(3))
     End Sub
 
     <Fact>
@@ -88,9 +92,14 @@ Public Class RuleTests
                 Forms.Form3.VerifRplctPoint(metres)
                 Assert.Equal(0.05, Forms.Form1.rapech, 9)
             Next
+            Forms.Form3.TextBox1.Text = "2,5 m"
+            Forms.Form3.VerifRplctPoint("2,5 m")
+            Assert.Single(Boxes)
+            Assert.Equal("1", Forms.Form3.TextBox1.Text)
+            Assert.Equal(0.02, Forms.Form1.rapech, 9)
             Forms.Form3.TextBox1.Text = "abc"
             Forms.Form3.VerifRplctPoint("abc")
-            Assert.Single(Boxes)
+            Assert.Equal(2, Boxes.Count)
             Assert.Equal("1", Forms.Form3.TextBox1.Text)
             Assert.Equal(0.02, Forms.Form1.rapech, 9)
             Forms.Form3.TextBox1.Text = ""
