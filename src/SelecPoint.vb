@@ -6,7 +6,7 @@ Public Class SelecPoint
     Private Declare Function GetDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
 
     Private Sub SelecPoint_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        Form1.Choisirpoint = False
+        Form1.choisirpoint = False
         Timer1.Stop()
     End Sub
 
@@ -16,12 +16,12 @@ Public Class SelecPoint
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         Dim mapos As Point = Control.MousePosition
-        Dim x As Integer = GetPixel(desktopDc, CShort(mapos.X), CShort(mapos.Y))
+        Dim pixel As Integer = GetPixel(desktopDc, mapos.X, mapos.Y)
         ' GetPixel returns a COLORREF laid out as &H00BBGGRR, so red is the low byte; &H00336699
         ' gives r=&H99, g=&H66, b=&H33.
-        r = x And &HFF
-        g = (x And &HFF00) >> 8
-        b = (x And &HFF0000) >> 16
+        r = pixel And &HFF
+        g = (pixel And &HFF00) >> 8
+        b = (pixel And &HFF0000) >> 16
 
         Dim color As Color = Color.FromArgb(r, g, b)
 
