@@ -19,7 +19,7 @@ Public Class Form5
     ''' </summary>
     Public Sub draw() 'nécessite double buffering
         Dim graph As Graphics = Me.CreateGraphics
-        Dim vY1 As Object
+        Dim i As Object
         Dim pleinecran As New Point(0, 0)
         Dim buf As BufferedGraphicsContext
         Dim bufgr As BufferedGraphics
@@ -130,14 +130,14 @@ Public Class Form5
             If CheckBox2.Checked = True Then
                 ' The trajectory covers every recorded point up to Maximum - 1 whatever the
                 ' current slider position. The Try skips indexes the arrays do not hold.
-                For vY1 = 3 To TrackBar1.Maximum - 1 '0 et 1 correspondent à vecteurs vitesses de l'algorithme, mais c'est 3 pour la trajectoire pour ne pas avoir de droites inversées entre vecteurs vitesse et segments de trajectoire
+                For i = 3 To TrackBar1.Maximum - 1 '0 et 1 correspondent à vecteurs vitesses de l'algorithme, mais c'est 3 pour la trajectoire pour ne pas avoir de droites inversées entre vecteurs vitesse et segments de trajectoire
                     descriptionT = New Pen(Color.BlueViolet, 1)
                     descriptionT.DashStyle = Drawing2D.DashStyle.Dot
                     Try
                         ' A point whose x or y rounds to 0 counts as unrecorded, so no segment is
                         ' drawn to it.
-                        If CInt(Form1.memoX1(vY1)) <> 0 And CInt(Form1.memoY1(vY1)) <> 0 Then
-                            Call bufgr.Graphics.DrawLine(descriptionT, CInt(Form1.memoX1(vY1 - 1)) + 10, CInt(Form1.memoY1(vY1 - 1)) + 10, CInt(Form1.memoX1(vY1)) + 10, CInt(Form1.memoY1(vY1)) + 10) 'trajectoire
+                        If CInt(Form1.memoX1(i)) <> 0 And CInt(Form1.memoY1(i)) <> 0 Then
+                            Call bufgr.Graphics.DrawLine(descriptionT, CInt(Form1.memoX1(i - 1)) + 10, CInt(Form1.memoY1(i - 1)) + 10, CInt(Form1.memoX1(i)) + 10, CInt(Form1.memoY1(i)) + 10) 'trajectoire
                         End If
                     Catch ex As Exception 'si vecteur n'existe pas, passe à suivant sans marquer d'erreur
                     End Try
@@ -196,12 +196,12 @@ Public Class Form5
 
             'ECHELLE SUR L'ECRAN POUR LES TRAJECTOIRES
             If CheckBox2.Checked = True Then
-                For vY1 = 3 To TrackBar1.Maximum - 1 '0 et 1 correspondent à vecteurs vitesses de l'algorithme, mais c'est 3 pour la trajectoire pour ne pas avoir de droites inversées entre vecteurs vitesse et segments de trajectoire
+                For i = 3 To TrackBar1.Maximum - 1 '0 et 1 correspondent à vecteurs vitesses de l'algorithme, mais c'est 3 pour la trajectoire pour ne pas avoir de droites inversées entre vecteurs vitesse et segments de trajectoire
                     descriptionT = New Pen(Color.Brown, 1)
                     descriptionT.DashStyle = Drawing2D.DashStyle.Dot
                     Try
-                        If CInt(Form1.memoX2(vY1)) <> 0 And CInt(Form1.memoY2(vY1)) <> 0 Then
-                            Call bufgr.Graphics.DrawLine(descriptionT, CInt(Form1.memoX2(vY1 - 1)) + 10, CInt(Form1.memoY2(vY1 - 1)) + 10, CInt(Form1.memoX2(vY1)) + 10, CInt(Form1.memoY2(vY1)) + 10) 'trajectoire
+                        If CInt(Form1.memoX2(i)) <> 0 And CInt(Form1.memoY2(i)) <> 0 Then
+                            Call bufgr.Graphics.DrawLine(descriptionT, CInt(Form1.memoX2(i - 1)) + 10, CInt(Form1.memoY2(i - 1)) + 10, CInt(Form1.memoX2(i)) + 10, CInt(Form1.memoY2(i)) + 10) 'trajectoire
                         End If
                     Catch ex As Exception 'si vecteur n'existe pas, passe à suivant sans marquer d'erreur
                     End Try
