@@ -182,7 +182,7 @@ Public Class Form1
                     Dim deltar As Object = CInt((Mycolor.R - PT1(1)) / 2.55)
                     Dim deltag As Object = CInt((Mycolor.G - PT1(2)) / 2.55)
                     Dim deltab As Object = CInt((Mycolor.B - PT1(3)) / 2.55)
-                    If Math.Abs(deltar - deltag) <= tolrapport * 1 And Math.Abs(deltar - deltab) <= tolrapport * 1 And Math.Abs(deltag - deltab) <= tolrapport * 1 Then
+                    If Math.Abs(deltar - deltag) <= tolrapport And Math.Abs(deltar - deltab) <= tolrapport And Math.Abs(deltag - deltab) <= tolrapport Then
                         Return True
                     Else
                         Return False

@@ -16,14 +16,14 @@ Public Class Form3
         Dim resultat As Object
         Dim resultat2 As Object
         Try
-            resultat = CDbl(textep) * 1
+            resultat = CDbl(textep)
             resultat2 = True
         Catch ex As Exception
             resultat2 = False
         End Try
 
         If resultat2 = True Then
-            Form1.rapech = CDbl(TextBox1.Text) * 1 / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
+            Form1.rapech = CDbl(TextBox1.Text) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
         Else
             ' CDbl follows the current culture, so a failed parse is retried with the other
             ' decimal separator.
@@ -34,18 +34,18 @@ Public Class Form3
                     If TextBox1.Text <> "" Then
                         MsgBox("Echelle non numérique !")
                         TextBox1.Text = 1
-                        Form1.rapech = CDbl(TextBox1.Text) * 1 / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
+                        Form1.rapech = CDbl(TextBox1.Text) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
                     Else
                         textep = 0
                         Form1.rapech = CDbl(textep) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
                     End If
                 Else
                     textep = Replace(textep, ".", ",")
-                    Form1.rapech = CDbl(textep) * 1 / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
+                    Form1.rapech = CDbl(textep) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
                 End If
             Else
                 textep = Replace(textep, ",", ".")
-                Form1.rapech = CDbl(textep) * 1 / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
+                Form1.rapech = CDbl(textep) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
             End If
         End If
 
