@@ -14,15 +14,15 @@ Public Class Form3
     ''' </summary>
     Sub VerifRplctPoint(ByVal textep As String)
         Dim resultat As Object
-        Dim resultat2 As Object
+        Dim numerique As Object
         Try
             resultat = CDbl(textep)
-            resultat2 = True
+            numerique = True
         Catch ex As Exception
-            resultat2 = False
+            numerique = False
         End Try
 
-        If resultat2 = True Then
+        If numerique = True Then
             Form1.rapech = CDbl(TextBox1.Text) / Math.Sqrt(Math.Pow((Form1.ech2x - Form1.ech1x), 2) + Math.Pow((Form1.ech2y - Form1.ech1y), 2))
         Else
             ' CDbl follows the current culture, so a failed parse is retried with the other
