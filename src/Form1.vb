@@ -140,7 +140,6 @@ Public Class Form1
         ' before it returns.
         If calcencours = False Then
             calcencours = True
-            Dim DEBcalc2 = Now
 
             If suivi = True Then
 
@@ -209,7 +208,6 @@ Public Class Form1
 
         Else
             Dim i, j As Object
-            Dim DEBcalc2 As DateTime
 
             ' A frame that cannot be opened is skipped by advancing numimg and searching the next
             ' one. GoTo then bypasses the measurement for the failed frame. The frame is copied so
@@ -227,20 +225,9 @@ Public Class Form1
             numimg += 1
             Application.DoEvents() 'permet de ne pas planter mais le calcul est legerement ralenti donc il faut faire attention
 
-            DEBcalc2 = My.Computer.Clock.LocalTime
-
             Dim source As Bitmap = New Bitmap(PictureBox1.Image)
 
-            Dim toto(100000) As String
-            Dim titi(100000) As String
-
-            Dim tutu(1000) As String
-            Dim titu(1000) As String
-            Dim tutui(1000) As String
-            Dim tutuiy(1000) As String
             Dim SommeX, SommeY As Integer
-            Dim zozo(1000) As String
-            Dim zozoi(1000) As String
 
 
 
@@ -286,9 +273,6 @@ Public Class Form1
                         ListePointXtp(IndexListePointtp) = i
                         ListePointYtp(IndexListePointtp) = j
                         IndexListePointtp += 1
-
-                        toto(index) = i
-                        titi(index) = j
 
                         SommeX += i
                         SommeY += j
@@ -493,7 +477,6 @@ suiv:
             CaptureInformation2.CounterFrames = 1
 
             AddHandler CaptureInformation2.CaptureInfo.FrameCaptureComplete, AddressOf NewCaptureReady
-            Dim DEBcalc = Now
 
             ' Hacer una captura
             Try
@@ -533,14 +516,10 @@ suiv:
         ' es una parte fundamental de la clase, se inicia automaticamente con la tecnología de la captura
         ' y se desactiva sin aviso.
         Dim CapturedFrame As PictureBox
-        Dim ExecTimers As TimeSpan
-        Dim MilSecs As Integer
 
         Try
             ' Relectura del fotograma capturado  ( guardamos el estado actual )
             CapturedFrame = Sender
-            ExecTimers = Now.Subtract(StartTime)
-            MilSecs = ExecTimers.Milliseconds
 
             ' Mostrar el número de capturas capturadas durante el período de tiempo definido
             NombreDeCapture += 1
@@ -639,7 +618,6 @@ suiv:
     ''' the order saved.
     ''' </summary>
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        Dim DEBcalc2 = Now()
         CaptureInformation2.CaptureInfo.CaptureFrame()
         bmp1(nbimages) = PictureBox1.Image
         Try
@@ -722,7 +700,6 @@ suiv:
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        Dim DEBcalc2 = Now
         Try
             CaptureInformation2.CaptureInfo.CaptureFrame()
         Catch ex As Exception

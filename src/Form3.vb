@@ -54,9 +54,6 @@ Public Class Form3
 
     Sub draw()
         Dim g As Graphics = Me.CreateGraphics()
-        Dim p1 As Point = New Point()
-        p1.X = 0
-        p1.Y = 0
         Dim context As BufferedGraphicsContext = BufferedGraphicsManager.Current
         ' Drawing goes to a buffer shown in one step by Render, so redraws do not flicker.
         Dim bgDrawing As BufferedGraphics = context.Allocate(g, Me.DisplayRectangle)
@@ -73,7 +70,6 @@ Public Class Form3
 
         End Try
 
-        Dim myPen As New Pen(Color.Brown, 3)
 
         ' Endpoints are in the same client coordinates as the mouse events, with no 30 px shift.
         bgDrawing.Graphics.DrawLine(Pens.Red, Form1.ech1x, Form1.ech1y, Form1.ech2x, Form1.ech2y)
@@ -82,7 +78,6 @@ Public Class Form3
         bgDrawing.Render()
         bgDrawing.Dispose()
         g.Dispose()
-        myPen.Dispose()
     End Sub
 
     Dim pt1 As Boolean

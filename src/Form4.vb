@@ -11,9 +11,6 @@ Public Class Form4
 
     Sub draw()
         Dim g As Graphics = Me.CreateGraphics()
-        Dim p1 As Point = New Point()
-        p1.X = 0
-        p1.Y = 0
         Dim context As BufferedGraphicsContext = BufferedGraphicsManager.Current
         Dim bgDrawing As BufferedGraphics = context.Allocate(g, Me.DisplayRectangle)
 
@@ -35,7 +32,6 @@ Public Class Form4
         Catch ex As Exception
 
         End Try
-        Dim myPen As New Pen(Color.Brown, 3)
 
 
         ' The target is a 10 px square, offset 5 px from DestX and DestY.
@@ -44,7 +40,6 @@ Public Class Form4
         bgDrawing.Render()
         bgDrawing.Dispose()
         g.Dispose()
-        myPen.Dispose()
     End Sub
 
 

@@ -20,7 +20,6 @@ Public Class Form5
     Public Sub draw() 'nécessite double buffering
         Dim graph As Graphics = Me.CreateGraphics
         Dim i As Object
-        Dim pleinecran As New Point(0, 0)
         Dim buf As BufferedGraphicsContext
         Dim bufgr As BufferedGraphics
         Dim nb_img As Object
