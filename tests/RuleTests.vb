@@ -13,7 +13,7 @@ Public Class RuleTests
     ' Saves the next frame, 40x40, lets recherchePT search it and gives the centre found, or
     ' nothing when no point was recorded.
     Private Function Centre(pixel As Func(Of Integer, Integer, Color)) As String
-        Dim n = CInt(Forms.Form1.IndexListePoint)
+        Dim n = Forms.Form1.IndexListePoint
         SaveFrame(FramePath(searched), 40, 40, pixel)
         searched += 1
         Forms.Form1.recherchePT()
