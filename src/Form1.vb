@@ -43,7 +43,6 @@ Public Class Form1
 
     Private NombreDeCapture As Int16       'Nombre de capture d'image effectuée ( réinitialisée à chaque boucle )
     Private TimeElapsCapture As Integer   'Temps entre deux captures
-    Private StartTime As Date               'Time de départ de la capture
 
     Public choisirpoint As Boolean
 
